@@ -421,6 +421,7 @@ Public Class ST5540Memory
         Dim i As Integer
         Dim mdatastr As String
 
+        Dialog1.Owner = Me
         Dialog1.setDialogText(My.Resources.Str1353)
         Dialog1.setMsgText(My.Resources.Str1354, My.Resources.Str1320)
         Dialog1.Show2()

@@ -1,0 +1,31 @@
+Module Module1
+
+    ' Number of memory units; arrays indexed 0 To MEM_NUMB_MAX hold one more slot than the
+    ' instrument can store.
+    Public Const MEM_NUMB_MAX As Integer = 1000
+
+    ' Set by the Cancel button of the progress dialog (Dialog1), polled by readMemData.
+    Public CancelFlg As Boolean
+
+    Public Function GetListSeparator() As String
+        '
+        '  information:    list separator of the current culture
+        '
+        Return Globalization.CultureInfo.CurrentCulture.TextInfo.ListSeparator
+    End Function
+
+    Public Function JoinStr(ByVal strs() As String, ByVal sepchar As String) As String
+        '
+        '  information:    the strings joined by the separator
+        '
+        Return String.Join(sepchar, strs)
+    End Function
+
+    Public Function ChangeNumberDecimalSeparator(ByVal text As String) As String
+        '
+        '  information:    the instrument's "." as the current culture's decimal separator
+        '
+        Return text.Replace(".", Globalization.CultureInfo.CurrentCulture.NumberFormat.NumberDecimalSeparator)
+    End Function
+
+End Module
