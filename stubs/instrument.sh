@@ -14,7 +14,7 @@ exe=$here/bin/Debug/net48/Instrument.exe
 serve() { exec socat "PTY,link=$link,raw,echo=0" "EXEC:mono $exe $memory"; }
 [ $# -gt 2 ] || serve
 serve &
-trap 'kill $!' EXIT
+trap 'kill $! 2>/dev/null || true' EXIT
 while [ ! -e "$link" ]; do sleep 0.1; done
 shift 2
 LD_PRELOAD="$here/ptymodem.so" MONO_IOMAP=all "$@"

@@ -6,7 +6,7 @@ Public Class InstrumentTests
     Private Const PortNumber As Integer = 5
     Private Const Link As String = "/dev/ttyS5"
 
-    ' Starts the stand-in with tests/memory.txt and waits for its port; Dispose stops it.
+    ' Starts the stand-in with tests/memory.txt and waits for it; Dispose stops it.
     Private Class StandIn
         Implements IDisposable
 
@@ -22,6 +22,13 @@ Public Class InstrumentTests
             Do Until IO.File.Exists(Link)
                 Threading.Thread.Sleep(100)
             Loop
+            ' Waits for the stand-in's first answer, so that a read does not time out on its start.
+            Dim probe As New ST5540Mem.CCOMPort With {.Port = PortNumber, .Speed = 9600}
+            probe.SetTimeout(10000)
+            probe.Open()
+            probe.SendString("*IDN?")
+            probe.RecvLineString()
+            probe.Close()
         End Sub
 
         Public Sub Dispose() Implements IDisposable.Dispose
