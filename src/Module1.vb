@@ -1,7 +1,6 @@
 Module Module1
 
-    ' Number of memory units; arrays indexed 0 To MEM_NUMB_MAX hold one more slot than the
-    ' instrument can store.
+    ' Highest index of the unit arrays (DataUnit1, ListedDataUnitNo); MeasData1 holds twice as many.
     Public Const MEM_NUMB_MAX As Integer = 1000
 
     ' Set by the Cancel button of the progress dialog (Dialog1), polled by readMemData.

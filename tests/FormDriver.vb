@@ -99,7 +99,7 @@ Friend Class FormDriver
         Dim shown As Form
 
         For Each shown In Application.OpenForms.Cast(Of Form)().ToList()
-            If shown.GetType().Name = "MessageBoxForm" And shown.Visible Then
+            If shown.GetType().Name = "MessageBoxForm" And shown.Visible And shown.DialogResult = DialogResult.None Then
                 Messages.Add(CStr(shown.GetType().GetField("msgbox_text", Any).GetValue(shown)))
                 shown.DialogResult = If(Answers.Count > 0, CType(Answers.Dequeue(), DialogResult), DialogResult.OK)
             End If

@@ -24,11 +24,16 @@ Public Class InstrumentTests
             Loop
             ' Waits for the stand-in's first answer, so that a read does not time out on its start.
             Dim probe As New ST5540Mem.CCOMPort With {.Port = PortNumber, .Speed = 9600}
-            probe.SetTimeout(10000)
-            probe.Open()
-            probe.SendString("*IDN?")
-            probe.RecvLineString()
-            probe.Close()
+            Try
+                probe.SetTimeout(10000)
+                probe.Open()
+                probe.SendString("*IDN?")
+                probe.RecvLineString()
+                probe.Close()
+            Catch
+                Dispose()
+                Throw
+            End Try
         End Sub
 
         Public Sub Dispose() Implements IDisposable.Dispose
