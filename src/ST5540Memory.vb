@@ -683,10 +683,10 @@ Public Class ST5540Memory
 
     '読み込み
     Private Sub LoadFile(ByVal loadfilename As String)
-        '読み込みのために共有する
-        Dim fileStream As New System.IO.FileStream(loadfilename, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite)
-
         Try
+            '読み込みのために共有する
+            Dim fileStream As New System.IO.FileStream(loadfilename, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite)
+
             Using sw As New System.IO.StreamReader(fileStream, System.Text.Encoding.Default)
                 Me.Cursor = Cursors.WaitCursor
 

@@ -53,8 +53,9 @@ Public Class MainFormTests
             End Sub)
     End Sub
 
+    ' A file without the header line, or a typed name that does not exist, gives an error and no units.
     <Fact>
-    Public Sub OpeningAFileWithoutTheHeaderLineShowsAnErrorAndNoUnits()
+    Public Sub OpeningAWrongOrMissingFileShowsAnErrorAndNoUnits()
         Dim path As String = TempFile("other.csv")
         IO.File.WriteAllLines(path, {"Some other file", FormDriver.Resource("Str1401") & ",PUMP"})
         FormDriver.Run(
@@ -62,6 +63,11 @@ Public Class MainFormTests
                 driver.Answers.Enqueue(path)
                 driver.CallForm("OpenToolStripMenuItem_Click")
                 Assert.Equal({FormDriver.Resource("Str1358")}, driver.Messages)
+                Assert.Empty(driver.Items("ListBox1"))
+
+                driver.Answers.Enqueue(path & ".missing")
+                driver.CallForm("OpenToolStripMenuItem_Click")
+                Assert.Equal(2, driver.Messages.Count)
                 Assert.Empty(driver.Items("ListBox1"))
             End Sub)
     End Sub
