@@ -83,15 +83,14 @@ Public Class ST5540Memory
         Me.Text = Me.Name
         'メニューの設定
         FileToolStripMenuItem.Text = My.Resources.Str1300
-        OpenToolStripMenuItem.ShortcutKeys = (CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.O), System.Windows.Forms.Keys))
         OpenToolStripMenuItem.Text = My.Resources.Str1301
-        OpenToolStripMenuItem.ShortcutKeys = (CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.O), System.Windows.Forms.Keys))
+        OpenToolStripMenuItem.ShortcutKeys = Keys.Control Or Keys.O
         SaveToolStripMenuItem.Text = My.Resources.Str1302
-        SaveToolStripMenuItem.ShortcutKeys = (CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.S), System.Windows.Forms.Keys))
+        SaveToolStripMenuItem.ShortcutKeys = Keys.Control Or Keys.S
         SaveAsToolStripMenuItem.Text = My.Resources.Str1303
-        SaveAsToolStripMenuItem.ShortcutKeys = (CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.A), System.Windows.Forms.Keys))
+        SaveAsToolStripMenuItem.ShortcutKeys = Keys.Control Or Keys.A
         ExitToolStripMenuItem.Text = My.Resources.Str1304
-        ExitToolStripMenuItem.ShortcutKeys = (CType((System.Windows.Forms.Keys.Control Or System.Windows.Forms.Keys.W), System.Windows.Forms.Keys))
+        ExitToolStripMenuItem.ShortcutKeys = Keys.Control Or Keys.W
         SettingsToolStripMenuItem.Text = My.Resources.Str1305
         COMPortsToolStripMenuItem.Text = My.Resources.Str1306
         UToolStripMenuItem.Text = My.Resources.Str1307
