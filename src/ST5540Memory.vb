@@ -67,7 +67,7 @@ Public Class ST5540Memory
         DataGridView1.EditMode = DataGridViewEditMode.EditProgrammatically
         DataGridView1.AllowUserToAddRows = False
         DispTable1 = New CDispTable(DataGridView1)
-        DispTable1.ColumnCount = 10
+        DispTable1.ColumnCount = CMeasData.Items
         DispTable1.SetColumnName(CMeasData.getHeaderStrArray())
 
         Label4.Text = ""
