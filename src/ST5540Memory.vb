@@ -294,10 +294,10 @@ Public Class ST5540Memory
                 Dim idn_str_list() As String = {"BRILAVEL,ST5540", "BRILAVEL,ST5541"}
                 ' Port 0 means automatic selection; the port that answers one of these identity
                 ' strings is used, and 0 means none answered.
-                Dim tObj As Object = COMPortManage1.SearchIdn(COMPortArray1, idn_str_list)
+                Dim foundport As Integer = COMPortManage1.SearchIdn(COMPortArray1, idn_str_list)
                 ' Rebuilds the port menu after the search.
                 UpdateMenuCOM()
-                Comm1.Port = CInt(tObj)
+                Comm1.Port = foundport
                 If Comm1.Port = 0 Then
                     Throw New Exception(My.Resources.Str1355)
                 End If
