@@ -39,7 +39,7 @@ Partial Class ST5540Memory
         Me.SettingsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.COMPortsToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.AUTOToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
-        Me.UToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
+        Me.UpdateToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.HelpToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.AboutToolStripMenuItem = New System.Windows.Forms.ToolStripMenuItem()
         Me.GroupBox1 = New System.Windows.Forms.GroupBox()
@@ -157,7 +157,7 @@ Partial Class ST5540Memory
         '
         'COMPortsToolStripMenuItem
         '
-        Me.COMPortsToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.AUTOToolStripMenuItem, Me.UToolStripMenuItem})
+        Me.COMPortsToolStripMenuItem.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.AUTOToolStripMenuItem, Me.UpdateToolStripMenuItem})
         Me.COMPortsToolStripMenuItem.Name = "COMPortsToolStripMenuItem"
         Me.COMPortsToolStripMenuItem.Size = New System.Drawing.Size(137, 22)
         Me.COMPortsToolStripMenuItem.Text = "COM Ports"
@@ -168,11 +168,11 @@ Partial Class ST5540Memory
         Me.AUTOToolStripMenuItem.Size = New System.Drawing.Size(120, 22)
         Me.AUTOToolStripMenuItem.Text = "AUTO"
         '
-        'UToolStripMenuItem
+        'UpdateToolStripMenuItem
         '
-        Me.UToolStripMenuItem.Name = "UToolStripMenuItem"
-        Me.UToolStripMenuItem.Size = New System.Drawing.Size(120, 22)
-        Me.UToolStripMenuItem.Text = "UpDate"
+        Me.UpdateToolStripMenuItem.Name = "UpdateToolStripMenuItem"
+        Me.UpdateToolStripMenuItem.Size = New System.Drawing.Size(120, 22)
+        Me.UpdateToolStripMenuItem.Text = "UpDate"
         '
         'HelpToolStripMenuItem
         '
@@ -338,7 +338,7 @@ Partial Class ST5540Memory
     Friend WithEvents AboutToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents AUTOToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents Button4 As System.Windows.Forms.Button
-    Friend WithEvents UToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents UpdateToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents MyApplicationBindingSource As System.Windows.Forms.BindingSource
     Friend WithEvents Label5 As System.Windows.Forms.Label
 

@@ -93,7 +93,7 @@ Public Class ST5540Memory
         ExitToolStripMenuItem.ShortcutKeys = Keys.Control Or Keys.W
         SettingsToolStripMenuItem.Text = My.Resources.Str1305
         COMPortsToolStripMenuItem.Text = My.Resources.Str1306
-        UToolStripMenuItem.Text = My.Resources.Str1307
+        UpdateToolStripMenuItem.Text = My.Resources.Str1307
         HelpToolStripMenuItem.Text = My.Resources.Str1308
         AboutToolStripMenuItem.Text = My.Resources.Str1309
 
@@ -165,7 +165,7 @@ Public Class ST5540Memory
         End If
 
         COMPortsToolStripMenuItem.DropDownItems.Add(MenuStripSeparator2)
-        COMPortsToolStripMenuItem.DropDownItems.Add(UToolStripMenuItem)
+        COMPortsToolStripMenuItem.DropDownItems.Add(UpdateToolStripMenuItem)
     End Sub
 
     Private Sub SetComPort(ByVal port As Integer)
@@ -202,7 +202,7 @@ Public Class ST5540Memory
     End Sub
 
 
-    Private Sub UToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UToolStripMenuItem.Click
+    Private Sub UpdateToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles UpdateToolStripMenuItem.Click
         COMPortManage1.Search(COMPortArray1)
 
         UpdateMenuCOM()
