@@ -686,10 +686,10 @@ Public Class ST5540Memory
             '読み込みのために共有する
             Dim fileStream As New System.IO.FileStream(loadfilename, IO.FileMode.Open, IO.FileAccess.Read, IO.FileShare.ReadWrite)
 
-            Using sw As New System.IO.StreamReader(fileStream, System.Text.Encoding.Default)
+            Using sr As New System.IO.StreamReader(fileStream, System.Text.Encoding.Default)
                 Me.Cursor = Cursors.WaitCursor
 
-                LoadFileMemData(sw)
+                LoadFileMemData(sr)
             End Using
             Me.Cursor = Cursors.Default
 
@@ -698,7 +698,7 @@ Public Class ST5540Memory
         End Try
     End Sub
 
-    Private Sub LoadFileMemData(ByVal sw As System.IO.StreamReader)
+    Private Sub LoadFileMemData(ByVal sr As System.IO.StreamReader)
         Dim linedata As String
         Dim readeddata() As String
         Dim listsep As String
@@ -710,7 +710,7 @@ Public Class ST5540Memory
         'ヘッダチェック
         Try
 
-            linedata = sw.ReadLine()
+            linedata = sr.ReadLine()
             readeddata = linedata.Split(listsep)
             ' The header text comes from resources, so a file saved under one UI language is
             ' rejected under another.
@@ -721,9 +721,9 @@ Public Class ST5540Memory
 
             ' The separator comes from GetListSeparator in both save and load, so the two must
             ' agree for a file to parse.
-            While sw.EndOfStream <> True
+            While sr.EndOfStream <> True
 
-                linedata = sw.ReadLine()
+                linedata = sr.ReadLine()
                 readeddata = linedata.Split(listsep)
                 If readeddata(0) = FILE_NAME_STR Then
 ' Reached both from the name test above and by GoTo from the inner loop; in both cases readeddata
@@ -736,19 +736,19 @@ MeasEnd:
 
                     ' The number line and the date line must directly follow the name line in this
                     ' order, as SaveFileMemData writes them.
-                    linedata = sw.ReadLine()
+                    linedata = sr.ReadLine()
                     readeddata = linedata.Split(listsep)
                     DataUnit1(DataUnitCount).NumberText = readeddata(1).Trim(ch)
 
-                    linedata = sw.ReadLine()
+                    linedata = sr.ReadLine()
                     readeddata = linedata.Split(listsep)
                     DataUnit1(DataUnitCount).LastUpDate = readeddata(1)
 
                     ' Lines whose first field is numeric are measurement rows; blank lines, the
                     ' column header line and any other text are skipped.
-                    While sw.EndOfStream <> True
+                    While sr.EndOfStream <> True
 
-                        linedata = sw.ReadLine()
+                        linedata = sr.ReadLine()
                         readeddata = linedata.Split(listsep)
                         If readeddata(0) = FILE_NAME_STR Then
                             ' A new name line closes the current unit, and the jump parses the new
