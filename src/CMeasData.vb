@@ -153,14 +153,11 @@ Public Class CMeasData
         '  date:           2006/06/28(水）
         '
         Dim sepchar As String
-        Dim headerstr As String
 
         ' Lines are joined with the current list separator. A saved line only splits back
         ' correctly under the same separator.
         sepchar = GetListSeparator()
-        headerstr = JoinStr(m_Header, sepchar)
-
-        getHeaderStrLine = headerstr
+        getHeaderStrLine = JoinStr(m_Header, sepchar)
     End Function
 
     Public Sub New()
@@ -171,12 +168,10 @@ Public Class CMeasData
         '  information:    字符列から行の字符列に
         '  date:           2006/06/07(火）
         '
-        Dim mStr As CMakeString
         Dim rData() As String
         ' Raw line needs at least 9 comma fields: reading, judge, polarity, condition, filter,
         ' current mode, two 110 settings, switch. Mode comes from the parameter, not the line.
         rData = Split(RawString, ",", , CompareMethod.Binary)
-        mStr = New CMakeString
         m_Data(0) = ChangeNumberDecimalSeparator(rData(0))
         ' Val turns the text into a table index. Val("1") = 1 gives "FAIL", and non-numeric text
         ' gives 0. An index past the filled entries yields Nothing, and one past the array bound
