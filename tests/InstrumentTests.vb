@@ -1,5 +1,5 @@
 ''' <summary>
-''' The read job against the instrument stand-in (stubs/instrument.sh), linked at /dev/ttyS5.
+''' Reading the memory from the instrument stand-in (stubs/instrument.sh), linked at /dev/ttyS5.
 ''' </summary>
 Public Class InstrumentTests
 
